@@ -121,9 +121,9 @@ Public Class Form1
                                 Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983844))
                                 Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetLink(ernsburi, StringTable.GetText(277983844), StringTable.GetText(277983632))
                                 Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetLink(ernsburi, StringTable.GetText(277983844), StringTable.GetText(277983642))
-                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983860))
-                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983860), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 6).Value = GetLink(ernsburi, StringTable.GetText(277983860), StringTable.GetText(277983642))
+                                Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983860))
+                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetLink(ernsburi, StringTable.GetText(277983860), StringTable.GetText(277983632))
+                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983860), StringTable.GetText(277983642))
                             Catch ex As Exception
 
                             End Try
@@ -151,9 +151,9 @@ Public Class Form1
                                 Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983772))
                                 Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetLink(ernsburi, StringTable.GetText(277983772), StringTable.GetText(277983632))
                                 Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetLink(ernsburi, StringTable.GetText(277983772), StringTable.GetText(277983642))
-                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983790))
-                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 6).Value = GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983642))
+                                Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983790))
+                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983632))
+                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983642))
                             Catch ex As Exception
 
                             End Try
@@ -176,9 +176,9 @@ Public Class Form1
                                 Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983953))
                                 Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetLink(ernsburi, StringTable.GetText(277983953), StringTable.GetText(277983632))
                                 Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetLink(ernsburi, StringTable.GetText(277983953), StringTable.GetText(277983642))
-                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983964))
-                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983964), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 6).Value = GetLink(ernsburi, StringTable.GetText(277983964), StringTable.GetText(277983642))
+                                Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983964))
+                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetLink(ernsburi, StringTable.GetText(277983964), StringTable.GetText(277983632))
+                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983964), StringTable.GetText(277983642))
 
                             Catch ex As Exception
 
@@ -202,9 +202,9 @@ Public Class Form1
                                 Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983987))
                                 Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetLink(ernsburi, StringTable.GetText(277983987), StringTable.GetText(277983632))
                                 Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetLink(ernsburi, StringTable.GetText(277983987), StringTable.GetText(277983642))
-                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983877))
-                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983877), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 6).Value = GetLink(ernsburi, StringTable.GetText(277983877), StringTable.GetText(277983642))
+                                Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983877))
+                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetLink(ernsburi, StringTable.GetText(277983877), StringTable.GetText(277983632))
+                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983877), StringTable.GetText(277983642))
                             Catch ex As Exception
 
                             End Try
@@ -227,9 +227,9 @@ Public Class Form1
                                 Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983900))
                                 Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetLink(ernsburi, StringTable.GetText(277983900), StringTable.GetText(277983632))
                                 Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetLink(ernsburi, StringTable.GetText(277983900), StringTable.GetText(277983642))
-                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983929))
-                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983929), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 6).Value = GetLink(ernsburi, StringTable.GetText(277983929), StringTable.GetText(277983642))
+                                Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983929))
+                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetLink(ernsburi, StringTable.GetText(277983929), StringTable.GetText(277983632))
+                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983929), StringTable.GetText(277983642))
                             Catch ex As Exception
 
                             End Try
@@ -252,9 +252,9 @@ Public Class Form1
                                 Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FinxFirstLink(ernsburi, StringTable.GetText(277984089))
                                 Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetLink(ernsburi, StringTable.GetText(277984089), StringTable.GetText(277983632))
                                 Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetLink(ernsburi, StringTable.GetText(277984089), StringTable.GetText(277983642))
-                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983790))
-                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 6).Value = GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983642))
+                                Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983790))
+                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983632))
+                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983642))
                             Catch ex As Exception
 
                             End Try
