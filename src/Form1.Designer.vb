@@ -339,7 +339,7 @@ Partial Class Form1
         '
         Me.cbcurrency.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.cbcurrency.FormattingEnabled = True
-        Me.cbcurrency.Items.AddRange(New Object() {"GDP", "EUR", "CAD", "USD", "CNY", "JPY ¥"})
+        Me.cbcurrency.Items.AddRange(New Object() {"GBP", "EUR", "CAD", "USD", "CNY", "JPY ¥"})
         Me.cbcurrency.Location = New System.Drawing.Point(121, 394)
         Me.cbcurrency.Name = "cbcurrency"
         Me.cbcurrency.Size = New System.Drawing.Size(107, 21)

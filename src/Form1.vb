@@ -108,22 +108,22 @@ Public Class Form1
                 Else
                     Select Case wew.Item(xc).ToString
                         Case StringTable.GetText(277983655)
-                            Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FindLink(ernsburi, StringTable.GetText(277983665))
-                            Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetPrice(ernsburi, StringTable.GetText(277983665), StringTable.GetText(277983632))
-                            Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetPrice(ernsburi, StringTable.GetText(277983665), StringTable.GetText(277983642))
-                            Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FindLink(ernsburi, StringTable.GetText(277983809))
-                            Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetPrice(ernsburi, StringTable.GetText(277983809), StringTable.GetText(277983632))
-                            Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetPrice(ernsburi, StringTable.GetText(277983809), StringTable.GetText(277983642))
+                            GetAndAddRows(FindLink(ernsburi, StringTable.GetText(277983665)), wew.Item(xc).ToString, 0)
+                            GetAndAddRows(GetPrice(ernsburi, StringTable.GetText(277983665), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                            GetAndAddRows(GetPrice(ernsburi, StringTable.GetText(277983665), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                            GetAndAddRows(FindLink(ernsburi, StringTable.GetText(277983809)), wew.Item(xc).ToString, 3)
+                            GetAndAddRows(GetPrice(ernsburi, StringTable.GetText(277983809), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                            GetAndAddRows(GetPrice(ernsburi, StringTable.GetText(277983809), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                         ' These two site names share the same section markers, so each fills its
                         ' own column using the same parsing.
                         Case StringTable.GetText(277983825), StringTable.GetText(277983837)
                             Try
-                                Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983844))
-                                Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetLink(ernsburi, StringTable.GetText(277983844), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetLink(ernsburi, StringTable.GetText(277983844), StringTable.GetText(277983642))
-                                Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983860))
-                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetLink(ernsburi, StringTable.GetText(277983860), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983860), StringTable.GetText(277983642))
+                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983844)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983844), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983844), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983860)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983860), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983860), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
@@ -132,7 +132,7 @@ Public Class Form1
                             ' Each lookup has its own Try, so a miss here cannot undo grid values
                             ' already written.
                             If tempimage = String.Empty Then
-                                ToolStripLabel1.Text = StringTable.GetText(277983748)
+                                Me.Invoke(New MethodInvoker(Sub() ToolStripLabel1.Text = StringTable.GetText(277983748)))
                                 Try
                                     tempimage = FindFirstImage(ernsburi, StringTable.GetText(277983860))
                                 Catch ex As Exception
@@ -148,12 +148,12 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277983765)
                             Try
-                                Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983772))
-                                Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetLink(ernsburi, StringTable.GetText(277983772), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetLink(ernsburi, StringTable.GetText(277983772), StringTable.GetText(277983642))
-                                Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983790))
-                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983642))
+                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983772)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983772), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983772), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983790)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
@@ -173,12 +173,12 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277983942)
                             Try
-                                Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983953))
-                                Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetLink(ernsburi, StringTable.GetText(277983953), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetLink(ernsburi, StringTable.GetText(277983953), StringTable.GetText(277983642))
-                                Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983964))
-                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetLink(ernsburi, StringTable.GetText(277983964), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983964), StringTable.GetText(277983642))
+                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983953)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983953), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983953), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983964)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983964), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983964), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
 
                             Catch ex As Exception
 
@@ -199,12 +199,12 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277983976)
                             Try
-                                Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983987))
-                                Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetLink(ernsburi, StringTable.GetText(277983987), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetLink(ernsburi, StringTable.GetText(277983987), StringTable.GetText(277983642))
-                                Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983877))
-                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetLink(ernsburi, StringTable.GetText(277983877), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983877), StringTable.GetText(277983642))
+                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983987)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983987), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983987), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983877)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983877), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983877), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
@@ -224,12 +224,12 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277983893)
                             Try
-                                Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983900))
-                                Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetLink(ernsburi, StringTable.GetText(277983900), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetLink(ernsburi, StringTable.GetText(277983900), StringTable.GetText(277983642))
-                                Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983929))
-                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetLink(ernsburi, StringTable.GetText(277983929), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983929), StringTable.GetText(277983642))
+                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983900)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983900), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983900), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983929)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983929), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983929), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
@@ -249,12 +249,12 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277984078)
                             Try
-                                Me.DataGridView1(wew.Item(xc).ToString, 0).Value = FinxFirstLink(ernsburi, StringTable.GetText(277984089))
-                                Me.DataGridView1(wew.Item(xc).ToString, 1).Value = GetLink(ernsburi, StringTable.GetText(277984089), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 2).Value = GetLink(ernsburi, StringTable.GetText(277984089), StringTable.GetText(277983642))
-                                Me.DataGridView1(wew.Item(xc).ToString, 3).Value = FinxFirstLink(ernsburi, StringTable.GetText(277983790))
-                                Me.DataGridView1(wew.Item(xc).ToString, 4).Value = GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983632))
-                                Me.DataGridView1(wew.Item(xc).ToString, 5).Value = GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983642))
+                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277984089)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277984089), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277984089), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983790)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
@@ -350,14 +350,14 @@ Public Class Form1
     ''' The kept text starts 4 characters past the first marker's match, or 9 past the fallback
     ''' marker's match, so these offsets must track those marker strings. Without a terminator, the
     ''' rest of the URL is kept. btnstart_Click only calls this once the lowercased URL contains one
-    ''' of the two markers.
+    ''' of the two markers, so the markers are looked up in the lowercased text here too.
     ''' </summary>
     Private Function GetPrice(text As String) As String
         Dim w As Integer
-        w = text.IndexOf(StringTable.GetText(277983743))
+        w = text.ToLower.IndexOf(StringTable.GetText(277983743))
         Dim data As String
         If w = -1 Then
-            w = text.IndexOf(StringTable.GetText(277984225))
+            w = text.ToLower.IndexOf(StringTable.GetText(277984225))
             data = Microsoft.VisualBasic.Right(text, Len(text) - w - 9)
         Else
             data = Microsoft.VisualBasic.Right(text, Len(text) - w - 4)
@@ -777,6 +777,7 @@ Public Class Form1
             Dim fromCurrency As String
             Dim rate As Double
             Dim row As Integer
+            Dim failure As String = String.Empty
             Select Case currency
                 Case StringTable.GetText(277986978)
                     symbol = StringTable.GetText(277986978)
@@ -817,7 +818,8 @@ Public Class Form1
                     End Select
                     Try
                         ' Makes one rate request per column. A failure at any row stops that
-                        ' column there, and earlier rows keep their converted text.
+                        ' column there, earlier rows keep their converted text, and the status
+                        ' shows the error instead of completion.
                         If currency <> fromCurrency Then
                             Try
                                 rate = GetRate(fromCurrency, currency)
@@ -827,7 +829,7 @@ Public Class Form1
                                     End If
                                 Next
                             Catch ex As Exception
-
+                                failure = ex.Message
                             End Try
                         End If
                     Catch ex As Exception
@@ -836,6 +838,9 @@ Public Class Form1
                 End If
             Next
             ToolStripLabel1.Text = StringTable.GetText(277987107)
+            If failure <> String.Empty Then
+                ToolStripLabel1.Text = failure
+            End If
         Else
             MsgBox(StringTable.GetText(277987120))
         End If
@@ -1201,7 +1206,7 @@ Public Class Form1
     ''' Runs a comparison on whatever page the embedded browser is showing.
     ''' </summary>
     Private Sub btncompare_Click(sender As Object, e As EventArgs) Handles btncompare.Click
-        txtwebsite.Text = WebBrowser1.Url.ToString
+        txtwebsite.Text = WebBrowser1.Url?.ToString
         btnstart_Click(sender, e)
     End Sub
 
@@ -1232,6 +1237,9 @@ Public Class Form1
             myStream = myWebResponse.GetResponseStream()
             myStreamReader = New StreamReader(myStream)
             html = myStreamReader.ReadToEnd()
+            myStreamReader.Close()
+            myStream.Close()
+            myWebResponse.Close()
             version = CInt(html)
             If version > currentversion Then
                 Dim answer As MsgBoxResult = MsgBox(StringTable.GetText(277986297), MsgBoxStyle.YesNo, StringTable.GetText(277980227))

@@ -39,4 +39,15 @@ Public Class Form1Tests
             File.Delete(settingsFile)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub CompareWithNoPageInTheBrowserTakesAnEmptyLink()
+        File.Delete(settingsFile)
+        Using form As New Form1()
+            form.Show()
+            form.txtwebsite.Text = "typed"
+            form.btncompare.PerformClick()
+            Assert.Equal(String.Empty, form.txtwebsite.Text)
+        End Using
+    End Sub
 End Class
