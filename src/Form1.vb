@@ -12,7 +12,7 @@ Public Class Form1
     ''' Must keep the same parameter list as GetAndAddRows, because GetAndAddRows wraps itself in
     ''' this delegate for Invoke.
     ''' </summary>
-    Public Delegate Sub AddDataGridViewRowDelegate(ByVal v1 As String, ByVal v2 As String, ByVal v3 As Integer)
+    Public Delegate Sub AddDataGridViewRowDelegate(ByVal value As String, ByVal columnName As String, ByVal rowIndex As Integer)
     Public Delegate Sub RemoveBlankGrid()
     ''' <summary>
     ''' Worker running GetData; Timer1_Tick checks whether it is still alive.
@@ -61,16 +61,15 @@ Public Class Form1
     Dim amazon_ca_unit_link As String = StringTable.GetText(277984295)
     ''' <summary>
     ''' Runs on the worker thread and calls itself again through Invoke, so the cell write happens
-    ''' on the UI thread. The parameter names do not match their roles: myhtml is the cell value,
-    ''' myproductsearch is the column name and mycolumn is the row index, as the DataGridView
+    ''' on the UI thread. The cell is found by column name and row index, as the DataGridView
     ''' (columnName, rowIndex) indexer expects.
     ''' </summary>
-    Private Sub GetAndAddRows(myhtml As String, myproductsearch As String, ByVal mycolumn As Integer)
+    Private Sub GetAndAddRows(value As String, columnName As String, ByVal rowIndex As Integer)
         If DataGridView1.InvokeRequired Then
             Dim d As New AddDataGridViewRowDelegate(AddressOf GetAndAddRows)
-            Me.Invoke(d, New Object() {myhtml, myproductsearch, mycolumn})
+            Me.Invoke(d, New Object() {value, columnName, rowIndex})
         Else
-            DataGridView1(myproductsearch, mycolumn).Value = myhtml
+            DataGridView1(columnName, rowIndex).Value = value
         End If
     End Sub
     ''' <summary>
