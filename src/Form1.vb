@@ -117,10 +117,10 @@ Public Class Form1
                         ' own column using the same parsing.
                         Case StringTable.GetText(277983825), StringTable.GetText(277983837)
                             Try
-                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983844)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983844)), wew.Item(xc).ToString, 0)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983844), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983844), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983860)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983860)), wew.Item(xc).ToString, 3)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983860), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983860), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
@@ -147,10 +147,10 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277983765)
                             Try
-                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983772)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983772)), wew.Item(xc).ToString, 0)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983772), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983772), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983790)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983790)), wew.Item(xc).ToString, 3)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
@@ -172,10 +172,10 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277983942)
                             Try
-                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983953)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983953)), wew.Item(xc).ToString, 0)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983953), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983953), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983964)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983964)), wew.Item(xc).ToString, 3)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983964), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983964), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
 
@@ -198,10 +198,10 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277983976)
                             Try
-                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983987)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983987)), wew.Item(xc).ToString, 0)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983987), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983987), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983877)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983877)), wew.Item(xc).ToString, 3)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983877), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983877), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
@@ -223,10 +223,10 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277983893)
                             Try
-                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983900)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983900)), wew.Item(xc).ToString, 0)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983900), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983900), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983929)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983929)), wew.Item(xc).ToString, 3)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983929), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983929), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
@@ -248,10 +248,10 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277984078)
                             Try
-                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277984089)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277984089)), wew.Item(xc).ToString, 0)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277984089), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277984089), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FinxFirstLink(ernsburi, StringTable.GetText(277983790)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983790)), wew.Item(xc).ToString, 3)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
                                 GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
@@ -623,7 +623,7 @@ Public Class Form1
     ''' Works like FindLink, but the section block ends at a different marker. Returns empty when
     ''' there is no section or on any error.
     ''' </summary>
-    Private Function FinxFirstLink(text As String, section As String) As String
+    Private Function FindFirstLink(text As String, section As String) As String
         Dim w As Integer = text.IndexOf(StringTable.GetText(277986822) & section)
         If w <> -1 Then
             Try
