@@ -80,7 +80,7 @@ Public Class Form1
     ''' </summary>
     Private Sub GetData()
         For xc As Integer = 0 To wew.Count - 1
-            Dim ernsburi As String
+            Dim html As String
             Dim myStream As Stream
             Dim myStreamReader As StreamReader
             Dim myHTTPWebRequest As HttpWebRequest
@@ -95,34 +95,34 @@ Public Class Form1
                 myHTTPWebResponse = DirectCast(myHTTPWebRequest.GetResponse(), HttpWebResponse)
                 myStream = myHTTPWebResponse.GetResponseStream
                 myStreamReader = New StreamReader(myStream)
-                ernsburi = myStreamReader.ReadToEnd()
+                html = myStreamReader.ReadToEnd()
                 myStreamReader.Close()
                 myStream.Close()
                 ' False means the three-row layout. True means the six-row layout, with separate
                 ' values per page section.
                 If myswitch = False Then
-                    GetAndAddRows(GetLink(ernsburi), wew.Item(xc).ToString, 0)
-                    GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                    GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                    GetAndAddRows(GetLink(html), wew.Item(xc).ToString, 0)
+                    GetAndAddRows(GetLink(html, StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                    GetAndAddRows(GetLink(html, StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
                 Else
                     Select Case wew.Item(xc).ToString
                         Case StringTable.GetText(277983655)
-                            GetAndAddRows(FindLink(ernsburi, StringTable.GetText(277983665)), wew.Item(xc).ToString, 0)
-                            GetAndAddRows(GetPrice(ernsburi, StringTable.GetText(277983665), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                            GetAndAddRows(GetPrice(ernsburi, StringTable.GetText(277983665), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                            GetAndAddRows(FindLink(ernsburi, StringTable.GetText(277983809)), wew.Item(xc).ToString, 3)
-                            GetAndAddRows(GetPrice(ernsburi, StringTable.GetText(277983809), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                            GetAndAddRows(GetPrice(ernsburi, StringTable.GetText(277983809), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                            GetAndAddRows(FindLink(html, StringTable.GetText(277983665)), wew.Item(xc).ToString, 0)
+                            GetAndAddRows(GetPrice(html, StringTable.GetText(277983665), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                            GetAndAddRows(GetPrice(html, StringTable.GetText(277983665), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                            GetAndAddRows(FindLink(html, StringTable.GetText(277983809)), wew.Item(xc).ToString, 3)
+                            GetAndAddRows(GetPrice(html, StringTable.GetText(277983809), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                            GetAndAddRows(GetPrice(html, StringTable.GetText(277983809), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                         ' These two site names share the same section markers, so each fills its
                         ' own column using the same parsing.
                         Case StringTable.GetText(277983825), StringTable.GetText(277983837)
                             Try
-                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983844)), wew.Item(xc).ToString, 0)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983844), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983844), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983860)), wew.Item(xc).ToString, 3)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983860), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983860), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983844)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983844), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983844), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983860)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983860), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983860), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
@@ -133,140 +133,140 @@ Public Class Form1
                             If tempimage = String.Empty Then
                                 Me.Invoke(New MethodInvoker(Sub() ToolStripLabel1.Text = StringTable.GetText(277983748)))
                                 Try
-                                    tempimage = FindFirstImage(ernsburi, StringTable.GetText(277983860))
+                                    tempimage = FindFirstImage(html, StringTable.GetText(277983860))
                                 Catch ex As Exception
 
                                 End Try
                             End If
                             If tempimage2 = String.Empty Then
                                 Try
-                                    tempimage2 = FindFirstImage(ernsburi, StringTable.GetText(277983844))
+                                    tempimage2 = FindFirstImage(html, StringTable.GetText(277983844))
                                 Catch ex As Exception
 
                                 End Try
                             End If
                         Case StringTable.GetText(277983765)
                             Try
-                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983772)), wew.Item(xc).ToString, 0)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983772), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983772), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983790)), wew.Item(xc).ToString, 3)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983772)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983772), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983772), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983790)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983790), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983790), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
                             If tempimage2 = String.Empty Then
                                 Try
-                                    tempimage2 = FindFirstImage(ernsburi, StringTable.GetText(277983772))
+                                    tempimage2 = FindFirstImage(html, StringTable.GetText(277983772))
                                 Catch ex As Exception
 
                                 End Try
                             End If
                             If tempimage = String.Empty Then
                                 Try
-                                    tempimage = FindFirstImage(ernsburi, StringTable.GetText(277983790))
+                                    tempimage = FindFirstImage(html, StringTable.GetText(277983790))
                                 Catch ex As Exception
 
                                 End Try
                             End If
                         Case StringTable.GetText(277983942)
                             Try
-                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983953)), wew.Item(xc).ToString, 0)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983953), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983953), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983964)), wew.Item(xc).ToString, 3)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983964), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983964), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983953)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983953), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983953), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983964)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983964), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983964), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
 
                             Catch ex As Exception
 
                             End Try
                             If tempimage2 = String.Empty Then
                                 Try
-                                    tempimage2 = FindFirstImage(ernsburi, StringTable.GetText(277983953))
+                                    tempimage2 = FindFirstImage(html, StringTable.GetText(277983953))
                                 Catch ex As Exception
 
                                 End Try
                             End If
                             If tempimage = String.Empty Then
                                 Try
-                                    tempimage = FindFirstImage(ernsburi, StringTable.GetText(277983964))
+                                    tempimage = FindFirstImage(html, StringTable.GetText(277983964))
                                 Catch ex As Exception
 
                                 End Try
                             End If
                         Case StringTable.GetText(277983976)
                             Try
-                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983987)), wew.Item(xc).ToString, 0)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983987), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983987), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983877)), wew.Item(xc).ToString, 3)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983877), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983877), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983987)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983987), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983987), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983877)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983877), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983877), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
                             If tempimage2 = String.Empty Then
                                 Try
-                                    tempimage2 = FindFirstImage(ernsburi, StringTable.GetText(277983987))
+                                    tempimage2 = FindFirstImage(html, StringTable.GetText(277983987))
                                 Catch ex As Exception
 
                                 End Try
                             End If
                             If tempimage = String.Empty Then
                                 Try
-                                    tempimage = FindFirstImage(ernsburi, StringTable.GetText(277983877))
+                                    tempimage = FindFirstImage(html, StringTable.GetText(277983877))
                                 Catch ex As Exception
 
                                 End Try
                             End If
                         Case StringTable.GetText(277983893)
                             Try
-                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983900)), wew.Item(xc).ToString, 0)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983900), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983900), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983929)), wew.Item(xc).ToString, 3)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983929), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983929), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983900)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983900), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983900), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983929)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983929), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983929), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
                             If tempimage2 = String.Empty Then
                                 Try
-                                    tempimage2 = FindFirstImage(ernsburi, StringTable.GetText(277983900))
+                                    tempimage2 = FindFirstImage(html, StringTable.GetText(277983900))
                                 Catch ex As Exception
 
                                 End Try
                             End If
                             If tempimage = String.Empty Then
                                 Try
-                                    tempimage = FindFirstImage(ernsburi, StringTable.GetText(277983929))
+                                    tempimage = FindFirstImage(html, StringTable.GetText(277983929))
                                 Catch ex As Exception
 
                                 End Try
                             End If
                         Case StringTable.GetText(277984078)
                             Try
-                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277984089)), wew.Item(xc).ToString, 0)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277984089), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277984089), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FindFirstLink(ernsburi, StringTable.GetText(277983790)), wew.Item(xc).ToString, 3)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                                GetAndAddRows(GetLink(ernsburi, StringTable.GetText(277983790), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277984089)), wew.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277984089), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277984089), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983790)), wew.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983790), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983790), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
                             If tempimage2 = String.Empty Then
                                 Try
-                                    tempimage2 = FindFirstImage(ernsburi, StringTable.GetText(277984089))
+                                    tempimage2 = FindFirstImage(html, StringTable.GetText(277984089))
                                 Catch ex As Exception
 
                                 End Try
                             End If
                             If tempimage = String.Empty Then
                                 Try
-                                    tempimage = FindFirstImage(ernsburi, StringTable.GetText(277983790))
+                                    tempimage = FindFirstImage(html, StringTable.GetText(277983790))
                                 Catch ex As Exception
 
                                 End Try
