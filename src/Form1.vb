@@ -22,7 +22,7 @@ Public Class Form1
     ''' Column names of the selected sites, in the order the columns were added; GetData iterates
     ''' over it.
     ''' </summary>
-    Dim wew As New ArrayList
+    Dim siteNames As New ArrayList
     ''' <summary>
     ''' False selects the three-row grid and True the six-row one; btnstart_Click sets it on each
     ''' run.
@@ -73,13 +73,13 @@ Public Class Form1
         End If
     End Sub
     ''' <summary>
-    ''' Worker-thread body started by btnstart_Click. It fetches one page per site in wew, in the
-    ''' order btnstart_Click added them, fills that site's column, and hides empty rows and columns
-    ''' at the end. The order matters because the first site that yields tempimage or tempimage2
-    ''' keeps it.
+    ''' Worker-thread body started by btnstart_Click. It fetches one page per site in siteNames, in
+    ''' the order btnstart_Click added them, fills that site's column, and hides empty rows and
+    ''' columns at the end. The order matters because the first site that yields tempimage or
+    ''' tempimage2 keeps it.
     ''' </summary>
     Private Sub GetData()
-        For xc As Integer = 0 To wew.Count - 1
+        For xc As Integer = 0 To siteNames.Count - 1
             Dim html As String
             Dim myStream As Stream
             Dim myStreamReader As StreamReader
@@ -90,7 +90,7 @@ Public Class Form1
                 ' "." as the host part, then lfriend between the same marker and terminator that
                 ' GetPrice(text) parsed it from. Any failure for one site is swallowed by the
                 ' outer Try, and the loop moves on to the next site.
-                myHTTPWebRequest = DirectCast(WebRequest.Create(StringTable.GetText(277983716) & wew.Item(xc).ToString.Replace("_"c, "."c) & StringTable.GetText(277983743) & lfriend & StringTable.GetText(277983624)), HttpWebRequest)
+                myHTTPWebRequest = DirectCast(WebRequest.Create(StringTable.GetText(277983716) & siteNames.Item(xc).ToString.Replace("_"c, "."c) & StringTable.GetText(277983743) & lfriend & StringTable.GetText(277983624)), HttpWebRequest)
                 myHTTPWebRequest.AllowAutoRedirect = True
                 myHTTPWebResponse = DirectCast(myHTTPWebRequest.GetResponse(), HttpWebResponse)
                 myStream = myHTTPWebResponse.GetResponseStream
@@ -101,35 +101,35 @@ Public Class Form1
                 ' False means the three-row layout. True means the six-row layout, with separate
                 ' values per page section.
                 If myswitch = False Then
-                    GetAndAddRows(GetLink(html), wew.Item(xc).ToString, 0)
-                    GetAndAddRows(GetLink(html, StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                    GetAndAddRows(GetLink(html, StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
+                    GetAndAddRows(GetLink(html), siteNames.Item(xc).ToString, 0)
+                    GetAndAddRows(GetLink(html, StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 1)
+                    GetAndAddRows(GetLink(html, StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 2)
                 Else
-                    Select Case wew.Item(xc).ToString
+                    Select Case siteNames.Item(xc).ToString
                         Case StringTable.GetText(277983655)
-                            GetAndAddRows(FindLink(html, StringTable.GetText(277983665)), wew.Item(xc).ToString, 0)
-                            GetAndAddRows(GetPrice(html, StringTable.GetText(277983665), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                            GetAndAddRows(GetPrice(html, StringTable.GetText(277983665), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                            GetAndAddRows(FindLink(html, StringTable.GetText(277983809)), wew.Item(xc).ToString, 3)
-                            GetAndAddRows(GetPrice(html, StringTable.GetText(277983809), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                            GetAndAddRows(GetPrice(html, StringTable.GetText(277983809), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                            GetAndAddRows(FindLink(html, StringTable.GetText(277983665)), siteNames.Item(xc).ToString, 0)
+                            GetAndAddRows(GetPrice(html, StringTable.GetText(277983665), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 1)
+                            GetAndAddRows(GetPrice(html, StringTable.GetText(277983665), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 2)
+                            GetAndAddRows(FindLink(html, StringTable.GetText(277983809)), siteNames.Item(xc).ToString, 3)
+                            GetAndAddRows(GetPrice(html, StringTable.GetText(277983809), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 4)
+                            GetAndAddRows(GetPrice(html, StringTable.GetText(277983809), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 5)
                         ' These two site names share the same section markers, so each fills its
                         ' own column using the same parsing.
                         Case StringTable.GetText(277983825), StringTable.GetText(277983837)
                             Try
-                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983844)), wew.Item(xc).ToString, 0)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983844), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983844), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983860)), wew.Item(xc).ToString, 3)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983860), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983860), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983844)), siteNames.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983844), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983844), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 2)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983860)), siteNames.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983860), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983860), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
-                            ' Filled only while still empty, so the first site in wew order that
-                            ' yields a value keeps it. btnstart_Click clears both before each run.
-                            ' Each lookup has its own Try, so a miss here cannot undo grid values
-                            ' already written.
+                            ' Filled only while still empty, so the first site in siteNames order
+                            ' that yields a value keeps it. btnstart_Click clears both before each
+                            ' run. Each lookup has its own Try, so a miss here cannot undo grid
+                            ' values already written.
                             If tempimage = String.Empty Then
                                 Me.Invoke(New MethodInvoker(Sub() ToolStripLabel1.Text = StringTable.GetText(277983748)))
                                 Try
@@ -147,12 +147,12 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277983765)
                             Try
-                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983772)), wew.Item(xc).ToString, 0)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983772), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983772), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983790)), wew.Item(xc).ToString, 3)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983790), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983790), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983772)), siteNames.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983772), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983772), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 2)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983790)), siteNames.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983790), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983790), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
@@ -172,12 +172,12 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277983942)
                             Try
-                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983953)), wew.Item(xc).ToString, 0)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983953), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983953), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983964)), wew.Item(xc).ToString, 3)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983964), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983964), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983953)), siteNames.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983953), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983953), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 2)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983964)), siteNames.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983964), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983964), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 5)
 
                             Catch ex As Exception
 
@@ -198,12 +198,12 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277983976)
                             Try
-                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983987)), wew.Item(xc).ToString, 0)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983987), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983987), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983877)), wew.Item(xc).ToString, 3)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983877), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983877), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983987)), siteNames.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983987), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983987), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 2)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983877)), siteNames.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983877), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983877), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
@@ -223,12 +223,12 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277983893)
                             Try
-                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983900)), wew.Item(xc).ToString, 0)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983900), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983900), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983929)), wew.Item(xc).ToString, 3)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983929), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983929), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983900)), siteNames.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983900), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983900), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 2)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983929)), siteNames.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983929), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983929), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
@@ -248,12 +248,12 @@ Public Class Form1
                             End If
                         Case StringTable.GetText(277984078)
                             Try
-                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277984089)), wew.Item(xc).ToString, 0)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277984089), StringTable.GetText(277983632)), wew.Item(xc).ToString, 1)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277984089), StringTable.GetText(277983642)), wew.Item(xc).ToString, 2)
-                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983790)), wew.Item(xc).ToString, 3)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983790), StringTable.GetText(277983632)), wew.Item(xc).ToString, 4)
-                                GetAndAddRows(GetLink(html, StringTable.GetText(277983790), StringTable.GetText(277983642)), wew.Item(xc).ToString, 5)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277984089)), siteNames.Item(xc).ToString, 0)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277984089), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 1)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277984089), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 2)
+                                GetAndAddRows(FindFirstLink(html, StringTable.GetText(277983790)), siteNames.Item(xc).ToString, 3)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983790), StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 4)
+                                GetAndAddRows(GetLink(html, StringTable.GetText(277983790), StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 5)
                             Catch ex As Exception
 
                             End Try
@@ -853,7 +853,7 @@ Public Class Form1
     Private Sub btnstart_Click(sender As Object, e As EventArgs) Handles btnstart.Click
         If btnstart.Text = StringTable.GetText(277984783) Then
             If txtwebsite.Text.ToLower.IndexOf(StringTable.GetText(277987295)) <> -1 And (txtwebsite.Text.ToLower.IndexOf(StringTable.GetText(277983743)) <> -1 Or txtwebsite.Text.ToLower.IndexOf(StringTable.GetText(277984225)) <> -1) Then
-                wew.Clear()
+                siteNames.Clear()
                 tempimage = String.Empty
                 tempimage2 = String.Empty
                 Dim website As String = txtwebsite.Text
@@ -867,73 +867,73 @@ Public Class Form1
                 DataGridView1.Rows.Clear()
                 DataGridView1.Columns.Clear()
                 ' The order of these blocks sets both the column order and the order in which
-                ' GetData visits the sites in wew. Each column Name also serves as the host part
-                ' of the request URL.
+                ' GetData visits the sites in siteNames. Each column Name also serves as the host
+                ' part of the request URL.
                 If chkaustria.Checked Then
-                    wew.Add(StringTable.GetText(277984078))
+                    siteNames.Add(StringTable.GetText(277984078))
                     Dim austriaColumn As New DataGridViewLinkColumn
                     austriaColumn.HeaderText = StringTable.GetText(277984880)
                     austriaColumn.Name = StringTable.GetText(277984078)
                     DataGridView1.Columns.Add(austriaColumn)
                 End If
                 If chkcanada.Checked Then
-                    wew.Add(StringTable.GetText(277983837))
+                    siteNames.Add(StringTable.GetText(277983837))
                     Dim canadaColumn As New DataGridViewLinkColumn
                     canadaColumn.HeaderText = StringTable.GetText(277984850)
                     canadaColumn.Name = StringTable.GetText(277983837)
                     DataGridView1.Columns.Add(canadaColumn)
                 End If
                 If chkchina.Checked Then
-                    wew.Add(StringTable.GetText(277987084))
+                    siteNames.Add(StringTable.GetText(277987084))
                     Dim chinaColumn As New DataGridViewLinkColumn
                     chinaColumn.HeaderText = StringTable.GetText(277984694)
                     chinaColumn.Name = StringTable.GetText(277987084)
                     DataGridView1.Columns.Add(chinaColumn)
                 End If
                 If chkfrance.Checked Then
-                    wew.Add(StringTable.GetText(277983942))
+                    siteNames.Add(StringTable.GetText(277983942))
                     Dim franceColumn As New DataGridViewLinkColumn
                     franceColumn.HeaderText = StringTable.GetText(277984666)
                     franceColumn.Name = StringTable.GetText(277983942)
                     DataGridView1.Columns.Add(franceColumn)
                 End If
                 If chkgermany.Checked Then
-                    wew.Add(StringTable.GetText(277983765))
+                    siteNames.Add(StringTable.GetText(277983765))
                     Dim germanyColumn As New DataGridViewLinkColumn
                     germanyColumn.HeaderText = StringTable.GetText(277984764)
                     germanyColumn.Name = StringTable.GetText(277983765)
                     DataGridView1.Columns.Add(germanyColumn)
                 End If
                 If chkitaly.Checked Then
-                    wew.Add(StringTable.GetText(277983893))
+                    siteNames.Add(StringTable.GetText(277983893))
                     Dim italyColumn As New DataGridViewLinkColumn
                     italyColumn.HeaderText = StringTable.GetText(277984737)
                     italyColumn.Name = StringTable.GetText(277983893)
                     DataGridView1.Columns.Add(italyColumn)
                 End If
                 If chkjapan.Checked Then
-                    wew.Add(StringTable.GetText(277987095))
+                    siteNames.Add(StringTable.GetText(277987095))
                     Dim japanColumn As New DataGridViewLinkColumn
                     japanColumn.HeaderText = StringTable.GetText(277984708)
                     japanColumn.Name = StringTable.GetText(277987095)
                     DataGridView1.Columns.Add(japanColumn)
                 End If
                 If chkspain.Checked Then
-                    wew.Add(StringTable.GetText(277983976))
+                    siteNames.Add(StringTable.GetText(277983976))
                     Dim spainColumn As New DataGridViewLinkColumn
                     spainColumn.HeaderText = StringTable.GetText(277984555)
                     spainColumn.Name = StringTable.GetText(277983976)
                     DataGridView1.Columns.Add(spainColumn)
                 End If
                 If chkuk.Checked Then
-                    wew.Add(StringTable.GetText(277983825))
+                    siteNames.Add(StringTable.GetText(277983825))
                     Dim ukColumn As New DataGridViewLinkColumn
                     ukColumn.HeaderText = StringTable.GetText(277984529)
                     ukColumn.Name = StringTable.GetText(277983825)
                     DataGridView1.Columns.Add(ukColumn)
                 End If
                 If chkusa.Checked Then
-                    wew.Add(StringTable.GetText(277983655))
+                    siteNames.Add(StringTable.GetText(277983655))
                     Dim usaColumn As New DataGridViewLinkColumn
                     usaColumn.HeaderText = StringTable.GetText(277987320)
                     usaColumn.Name = StringTable.GetText(277983655)
@@ -977,7 +977,7 @@ Public Class Form1
                 tr.Start()
                 Timer1.Start()
                 ' Both buttons stay disabled until Timer1_Tick sees the worker end, so a second
-                ' run cannot replace tr and wew while GetData is still reading them.
+                ' run cannot replace tr and siteNames while GetData is still reading them.
                 btnstart.Enabled = False
                 btncompare.Enabled = False
             Else
