@@ -31,7 +31,7 @@ Public Class Form1
     ''' <summary>
     ''' Product identifier parsed from the pasted URL; it is inserted into request and click URLs.
     ''' </summary>
-    Dim lfriend As String
+    Dim productId As String
     ''' <summary>
     ''' Stays False while Form1_Load applies saved settings. Changing Checked there raises
     ''' CheckedChanged, which calls SaveSettings. This flag makes those calls do nothing, so the
@@ -45,7 +45,7 @@ Public Class Form1
     Dim currentversion As Integer = 5
     ''' <summary>
     ''' Holds the value from the first site that yields one; it is used in six-row click links and
-    ''' falls back to lfriend.
+    ''' falls back to productId.
     ''' </summary>
     Dim tempimage As String
     Dim tempimage2 As String
@@ -87,10 +87,10 @@ Public Class Form1
             Dim myHTTPWebResponse As HttpWebResponse
             Try
                 ' The request URL is the fixed prefix, then the column name with "_" turned into
-                ' "." as the host part, then lfriend between the same marker and terminator that
-                ' GetPrice(text) parsed it from. Any failure for one site is swallowed by the
+                ' "." as the host part, then productId between the same marker and terminator that
+                ' GetProductId(text) parsed it from. Any failure for one site is swallowed by the
                 ' outer Try, and the loop moves on to the next site.
-                myHTTPWebRequest = DirectCast(WebRequest.Create(StringTable.GetText(277983716) & siteNames.Item(xc).ToString.Replace("_"c, "."c) & StringTable.GetText(277983743) & lfriend & StringTable.GetText(277983624)), HttpWebRequest)
+                myHTTPWebRequest = DirectCast(WebRequest.Create(StringTable.GetText(277983716) & siteNames.Item(xc).ToString.Replace("_"c, "."c) & StringTable.GetText(277983743) & productId & StringTable.GetText(277983624)), HttpWebRequest)
                 myHTTPWebRequest.AllowAutoRedirect = True
                 myHTTPWebResponse = DirectCast(myHTTPWebRequest.GetResponse(), HttpWebResponse)
                 myStream = myHTTPWebResponse.GetResponseStream
@@ -278,18 +278,18 @@ Public Class Form1
             End Try
 
         Next
-        ' When no site produced a value, fall back to lfriend so the six-row links built in
+        ' When no site produced a value, fall back to productId so the six-row links built in
         ' DataGridView1_CellContentClick still carry an identifier.
         If tempimage = String.Empty Then
             Try
-                tempimage = lfriend
+                tempimage = productId
             Catch ex As Exception
 
             End Try
         End If
         If tempimage2 = String.Empty Then
             Try
-                tempimage2 = lfriend
+                tempimage2 = productId
             Catch ex As Exception
 
             End Try
@@ -344,14 +344,14 @@ Public Class Form1
     End Function
 
     ''' <summary>
-    ''' Despite the name, this pulls the product identifier out of the pasted URL. It is the inverse
-    ''' of the URL that GetData builds: the identifier follows one marker and ends at a terminator.
+    ''' Pulls the product identifier out of the pasted URL. It is the inverse of the URL that
+    ''' GetData builds: the identifier follows one marker and ends at a terminator.
     ''' The kept text starts 4 characters past the first marker's match, or 9 past the fallback
     ''' marker's match, so these offsets must track those marker strings. Without a terminator, the
     ''' rest of the URL is kept. btnstart_Click only calls this once the lowercased URL contains one
     ''' of the two markers, so the markers are looked up in the lowercased text here too.
     ''' </summary>
-    Private Function GetPrice(text As String) As String
+    Private Function GetProductId(text As String) As String
         Dim w As Integer
         w = text.ToLower.IndexOf(StringTable.GetText(277983743))
         Dim data As String
@@ -847,7 +847,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Acts only when the button shows the expected caption. The URL must contain one token and one
-    ''' of the two markers GetPrice(text) looks for. Otherwise a message is shown and nothing
+    ''' of the two markers GetProductId(text) looks for. Otherwise a message is shown and nothing
     ''' changes.
     ''' </summary>
     Private Sub btnstart_Click(sender As Object, e As EventArgs) Handles btnstart.Click
@@ -940,12 +940,12 @@ Public Class Form1
                     DataGridView1.Columns.Add(usaColumn)
                 End If
                 DataGridView1.RowHeadersWidth = 100
-                lfriend = GetPrice(website)
+                productId = GetProductId(website)
                 myswitch = False
                 ' An identifier without this marker selects the six-row layout and a wider row
                 ' header. The header texts set below are what DataGridView1_CellContentClick
                 ' matches to build links, so the two sets must stay the same.
-                If lfriend.IndexOf(StringTable.GetText(277987204)) = -1 Then
+                If productId.IndexOf(StringTable.GetText(277987204)) = -1 Then
                     myswitch = True
                     DataGridView1.RowHeadersWidth = 150
                 End If
@@ -1019,21 +1019,21 @@ Public Class Form1
                     unitLink = String.Empty
             End Select
             ' myswitch still holds the layout of the last run, which matches the rows on screen.
-            ' Three-row links use lfriend. In the six-row layout, rows 1–2 use tempimage2 and rows
-            ' 3–5 use tempimage.
+            ' Three-row links use productId. In the six-row layout, rows 1–2 use tempimage2 and
+            ' rows 3–5 use tempimage.
             If Not myswitch Then
                 Select Case DataGridView1.Rows(e.RowIndex).HeaderCell.Value
                     Case StringTable.GetText(277987212)
-                        url = url & StringTable.GetText(277983743) & lfriend & StringTable.GetText(277985499)
+                        url = url & StringTable.GetText(277983743) & productId & StringTable.GetText(277985499)
                     Case StringTable.GetText(277987227)
-                        url = url & StringTable.GetText(277985506) & lfriend & StringTable.GetText(277985533)
+                        url = url & StringTable.GetText(277985506) & productId & StringTable.GetText(277985533)
                     Case StringTable.GetText(277987237)
-                        url = url & StringTable.GetText(277985506) & lfriend & StringTable.GetText(277985448)
+                        url = url & StringTable.GetText(277985506) & productId & StringTable.GetText(277985448)
                 End Select
             Else
                 Select Case DataGridView1.Rows(e.RowIndex).HeaderCell.Value
                     Case StringTable.GetText(277987246)
-                        url = url & StringTable.GetText(277983743) & lfriend & StringTable.GetText(277985499)
+                        url = url & StringTable.GetText(277983743) & productId & StringTable.GetText(277985499)
                     Case StringTable.GetText(277985351)
                         url = url & StringTable.GetText(277985506) & tempimage2 & StringTable.GetText(277985625)
                     Case StringTable.GetText(277985371)
