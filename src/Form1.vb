@@ -27,7 +27,7 @@ Public Class Form1
     ''' False selects the three-row grid and True the six-row one; btnstart_Click sets it on each
     ''' run.
     ''' </summary>
-    Dim myswitch As Boolean
+    Dim sixRowLayout As Boolean
     ''' <summary>
     ''' Product identifier parsed from the pasted URL; it is inserted into request and click URLs.
     ''' </summary>
@@ -100,7 +100,7 @@ Public Class Form1
                 myStream.Close()
                 ' False means the three-row layout. True means the six-row layout, with separate
                 ' values per page section.
-                If myswitch = False Then
+                If sixRowLayout = False Then
                     GetAndAddRows(GetLink(html), siteNames.Item(xc).ToString, 0)
                     GetAndAddRows(GetLink(html, StringTable.GetText(277983632)), siteNames.Item(xc).ToString, 1)
                     GetAndAddRows(GetLink(html, StringTable.GetText(277983642)), siteNames.Item(xc).ToString, 2)
@@ -941,15 +941,15 @@ Public Class Form1
                 End If
                 DataGridView1.RowHeadersWidth = 100
                 productId = GetProductId(website)
-                myswitch = False
+                sixRowLayout = False
                 ' An identifier without this marker selects the six-row layout and a wider row
                 ' header. The header texts set below are what DataGridView1_CellContentClick
                 ' matches to build links, so the two sets must stay the same.
                 If productId.IndexOf(StringTable.GetText(277987204)) = -1 Then
-                    myswitch = True
+                    sixRowLayout = True
                     DataGridView1.RowHeadersWidth = 150
                 End If
-                If Not myswitch Then
+                If Not sixRowLayout Then
                     DataGridView1.Rows.Add()
                     DataGridView1.Rows(0).HeaderCell.Value = StringTable.GetText(277987212)
                     DataGridView1.Rows.Add()
@@ -1018,10 +1018,10 @@ Public Class Form1
                     url = StringTable.GetText(277983716) & DataGridView1.Columns(e.ColumnIndex).Name.Replace("_"c, "."c)
                     unitLink = String.Empty
             End Select
-            ' myswitch still holds the layout of the last run, which matches the rows on screen.
+            ' sixRowLayout still holds the layout of the last run, which matches the rows on screen.
             ' Three-row links use productId. In the six-row layout, rows 1–2 use tempimage2 and
             ' rows 3–5 use tempimage.
-            If Not myswitch Then
+            If Not sixRowLayout Then
                 Select Case DataGridView1.Rows(e.RowIndex).HeaderCell.Value
                     Case StringTable.GetText(277987212)
                         url = url & StringTable.GetText(277983743) & productId & StringTable.GetText(277985499)
