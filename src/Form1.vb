@@ -37,7 +37,7 @@ Public Class Form1
     ''' CheckedChanged, which calls SaveSettings. This flag makes those calls do nothing, so the
     ''' file is not rewritten from a half-applied state.
     ''' </summary>
-    Dim myanswer As Boolean
+    Dim settingsApplied As Boolean
     ''' <summary>
     ''' Compared with the integer returned by the update check; a larger number prompts for an
     ''' update.
@@ -373,7 +373,7 @@ Public Class Form1
     ''' defaults stay. Each checkbox is on only when its token appears anywhere in the text.
     ''' </summary>
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        myanswer = False
+        settingsApplied = False
         If System.IO.File.Exists(My.Application.Info.DirectoryPath & StringTable.GetText(277984241)) Then
 
             Dim w As System.IO.TextReader = New StreamReader(My.Application.Info.DirectoryPath & StringTable.GetText(277984241))
@@ -449,7 +449,7 @@ Public Class Form1
 
         ' Settings are now applied, so later control changes are saved. tmrupdate fires after its
         ' 1000 ms interval and runs the update check.
-        myanswer = True
+        settingsApplied = True
         tmrupdate.Start()
     End Sub
 
@@ -1064,7 +1064,7 @@ Public Class Form1
     ''' back.
     ''' </summary>
     Private Sub SaveSettings()
-        If myanswer Then
+        If settingsApplied Then
             Dim w As New StreamWriter(My.Application.Info.DirectoryPath & StringTable.GetText(277984241))
             If chkaustria.Checked Then
                 w.WriteLine(StringTable.GetText(277984133))
