@@ -47,8 +47,8 @@ Public Class Form1
     ''' Holds the value from the first site that yields one; it is used in six-row click links and
     ''' falls back to productId.
     ''' </summary>
-    Dim tempimage As String
-    Dim tempimage2 As String
+    Dim secondSectionProductId As String
+    Dim firstSectionProductId As String
     ''' <summary>
     ''' Referral tags appended to click and search URLs for their sites.
     ''' </summary>
@@ -75,8 +75,8 @@ Public Class Form1
     ''' <summary>
     ''' Worker-thread body started by btnstart_Click. It fetches one page per site in siteNames, in
     ''' the order btnstart_Click added them, fills that site's column, and hides empty rows and
-    ''' columns at the end. The order matters because the first site that yields tempimage or
-    ''' tempimage2 keeps it.
+    ''' columns at the end. The order matters because the first site that yields
+    ''' secondSectionProductId or firstSectionProductId keeps it.
     ''' </summary>
     Private Sub GetData()
         For xc As Integer = 0 To siteNames.Count - 1
@@ -130,17 +130,17 @@ Public Class Form1
                             ' that yields a value keeps it. btnstart_Click clears both before each
                             ' run. Each lookup has its own Try, so a miss here cannot undo grid
                             ' values already written.
-                            If tempimage = String.Empty Then
+                            If secondSectionProductId = String.Empty Then
                                 Me.Invoke(New MethodInvoker(Sub() ToolStripLabel1.Text = StringTable.GetText(277983748)))
                                 Try
-                                    tempimage = FindFirstImage(html, StringTable.GetText(277983860))
+                                    secondSectionProductId = FindFirstImage(html, StringTable.GetText(277983860))
                                 Catch ex As Exception
 
                                 End Try
                             End If
-                            If tempimage2 = String.Empty Then
+                            If firstSectionProductId = String.Empty Then
                                 Try
-                                    tempimage2 = FindFirstImage(html, StringTable.GetText(277983844))
+                                    firstSectionProductId = FindFirstImage(html, StringTable.GetText(277983844))
                                 Catch ex As Exception
 
                                 End Try
@@ -156,16 +156,16 @@ Public Class Form1
                             Catch ex As Exception
 
                             End Try
-                            If tempimage2 = String.Empty Then
+                            If firstSectionProductId = String.Empty Then
                                 Try
-                                    tempimage2 = FindFirstImage(html, StringTable.GetText(277983772))
+                                    firstSectionProductId = FindFirstImage(html, StringTable.GetText(277983772))
                                 Catch ex As Exception
 
                                 End Try
                             End If
-                            If tempimage = String.Empty Then
+                            If secondSectionProductId = String.Empty Then
                                 Try
-                                    tempimage = FindFirstImage(html, StringTable.GetText(277983790))
+                                    secondSectionProductId = FindFirstImage(html, StringTable.GetText(277983790))
                                 Catch ex As Exception
 
                                 End Try
@@ -182,16 +182,16 @@ Public Class Form1
                             Catch ex As Exception
 
                             End Try
-                            If tempimage2 = String.Empty Then
+                            If firstSectionProductId = String.Empty Then
                                 Try
-                                    tempimage2 = FindFirstImage(html, StringTable.GetText(277983953))
+                                    firstSectionProductId = FindFirstImage(html, StringTable.GetText(277983953))
                                 Catch ex As Exception
 
                                 End Try
                             End If
-                            If tempimage = String.Empty Then
+                            If secondSectionProductId = String.Empty Then
                                 Try
-                                    tempimage = FindFirstImage(html, StringTable.GetText(277983964))
+                                    secondSectionProductId = FindFirstImage(html, StringTable.GetText(277983964))
                                 Catch ex As Exception
 
                                 End Try
@@ -207,16 +207,16 @@ Public Class Form1
                             Catch ex As Exception
 
                             End Try
-                            If tempimage2 = String.Empty Then
+                            If firstSectionProductId = String.Empty Then
                                 Try
-                                    tempimage2 = FindFirstImage(html, StringTable.GetText(277983987))
+                                    firstSectionProductId = FindFirstImage(html, StringTable.GetText(277983987))
                                 Catch ex As Exception
 
                                 End Try
                             End If
-                            If tempimage = String.Empty Then
+                            If secondSectionProductId = String.Empty Then
                                 Try
-                                    tempimage = FindFirstImage(html, StringTable.GetText(277983877))
+                                    secondSectionProductId = FindFirstImage(html, StringTable.GetText(277983877))
                                 Catch ex As Exception
 
                                 End Try
@@ -232,16 +232,16 @@ Public Class Form1
                             Catch ex As Exception
 
                             End Try
-                            If tempimage2 = String.Empty Then
+                            If firstSectionProductId = String.Empty Then
                                 Try
-                                    tempimage2 = FindFirstImage(html, StringTable.GetText(277983900))
+                                    firstSectionProductId = FindFirstImage(html, StringTable.GetText(277983900))
                                 Catch ex As Exception
 
                                 End Try
                             End If
-                            If tempimage = String.Empty Then
+                            If secondSectionProductId = String.Empty Then
                                 Try
-                                    tempimage = FindFirstImage(html, StringTable.GetText(277983929))
+                                    secondSectionProductId = FindFirstImage(html, StringTable.GetText(277983929))
                                 Catch ex As Exception
 
                                 End Try
@@ -257,16 +257,16 @@ Public Class Form1
                             Catch ex As Exception
 
                             End Try
-                            If tempimage2 = String.Empty Then
+                            If firstSectionProductId = String.Empty Then
                                 Try
-                                    tempimage2 = FindFirstImage(html, StringTable.GetText(277984089))
+                                    firstSectionProductId = FindFirstImage(html, StringTable.GetText(277984089))
                                 Catch ex As Exception
 
                                 End Try
                             End If
-                            If tempimage = String.Empty Then
+                            If secondSectionProductId = String.Empty Then
                                 Try
-                                    tempimage = FindFirstImage(html, StringTable.GetText(277983790))
+                                    secondSectionProductId = FindFirstImage(html, StringTable.GetText(277983790))
                                 Catch ex As Exception
 
                                 End Try
@@ -280,16 +280,16 @@ Public Class Form1
         Next
         ' When no site produced a value, fall back to productId so the six-row links built in
         ' DataGridView1_CellContentClick still carry an identifier.
-        If tempimage = String.Empty Then
+        If secondSectionProductId = String.Empty Then
             Try
-                tempimage = productId
+                secondSectionProductId = productId
             Catch ex As Exception
 
             End Try
         End If
-        If tempimage2 = String.Empty Then
+        If firstSectionProductId = String.Empty Then
             Try
-                tempimage2 = productId
+                firstSectionProductId = productId
             Catch ex As Exception
 
             End Try
@@ -854,8 +854,8 @@ Public Class Form1
         If btnstart.Text = StringTable.GetText(277984783) Then
             If txtwebsite.Text.ToLower.IndexOf(StringTable.GetText(277987295)) <> -1 And (txtwebsite.Text.ToLower.IndexOf(StringTable.GetText(277983743)) <> -1 Or txtwebsite.Text.ToLower.IndexOf(StringTable.GetText(277984225)) <> -1) Then
                 siteNames.Clear()
-                tempimage = String.Empty
-                tempimage2 = String.Empty
+                secondSectionProductId = String.Empty
+                firstSectionProductId = String.Empty
                 Dim website As String = txtwebsite.Text
                 ' Prepends the scheme prefix when the first 7 characters, compared in lower case,
                 ' differ from it.
@@ -1019,8 +1019,8 @@ Public Class Form1
                     unitLink = String.Empty
             End Select
             ' sixRowLayout still holds the layout of the last run, which matches the rows on screen.
-            ' Three-row links use productId. In the six-row layout, rows 1–2 use tempimage2 and
-            ' rows 3–5 use tempimage.
+            ' Three-row links use productId. In the six-row layout, rows 1–2 use
+            ' firstSectionProductId and rows 3–5 use secondSectionProductId.
             If Not sixRowLayout Then
                 Select Case DataGridView1.Rows(e.RowIndex).HeaderCell.Value
                     Case StringTable.GetText(277987212)
@@ -1035,15 +1035,15 @@ Public Class Form1
                     Case StringTable.GetText(277987246)
                         url = url & StringTable.GetText(277983743) & productId & StringTable.GetText(277985499)
                     Case StringTable.GetText(277985351)
-                        url = url & StringTable.GetText(277985506) & tempimage2 & StringTable.GetText(277985625)
+                        url = url & StringTable.GetText(277985506) & firstSectionProductId & StringTable.GetText(277985625)
                     Case StringTable.GetText(277985371)
-                        url = url & StringTable.GetText(277985506) & tempimage2 & StringTable.GetText(277985548)
+                        url = url & StringTable.GetText(277985506) & firstSectionProductId & StringTable.GetText(277985548)
                     Case StringTable.GetText(277985390)
-                        url = url & StringTable.GetText(277983743) & tempimage & StringTable.GetText(277985499)
+                        url = url & StringTable.GetText(277983743) & secondSectionProductId & StringTable.GetText(277985499)
                     Case StringTable.GetText(277985287)
-                        url = url & StringTable.GetText(277985506) & tempimage & StringTable.GetText(277985733)
+                        url = url & StringTable.GetText(277985506) & secondSectionProductId & StringTable.GetText(277985733)
                     Case StringTable.GetText(277985307)
-                        url = url & StringTable.GetText(277985506) & tempimage & StringTable.GetText(277985785)
+                        url = url & StringTable.GetText(277985506) & secondSectionProductId & StringTable.GetText(277985785)
                 End Select
             End If
             url += unitLink
